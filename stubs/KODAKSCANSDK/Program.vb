@@ -2,7 +2,8 @@
 ' The attached scanners are the folders in the folder that KODAKSCANSDK_DEVICES names: a folder's
 ' name is the scanner's name, the image files directly in it are the sheets in its feeder, in name
 ' order, and its subfolder Flatbed, where it has one, holds the page on its glass. Every function
-' answers 0 when done and an error code otherwise, but SelectScanner, which answers the names.
+' answers 0 when done and an error code otherwise, but SelectScanner, which answers the names, and
+' IsFBAttached, which answers 1 or 0.
 
 Public Delegate Sub ScanEventHandler(ByVal args As String)
 
