@@ -142,6 +142,7 @@ Public Class Form1
     Private Sub OpenScanner_Click(ByVal sender As System.Object, _
                             ByVal e As System.EventArgs) Handles btnOpenScanner.Click
         Dim status As Integer
+        Dim nNumber As Integer
 
         gboxSelect.Enabled = False
 
@@ -154,9 +155,11 @@ Public Class Form1
         If status <> 0 Then
             MsgBox("An error occurred: SetFileNumber" + vbCrLf + status.ToString("X"))
         End If
-        ' Text that is empty or not a whole number throws here. The counter restarts from the same
-        ' number the SDK was given.
-        filenumber = Convert.ToInt32(m_szFileNumber)
+        ' The counter restarts from the same number the SDK was given; text that is empty or not a
+        ' whole number leaves it where it is.
+        If Integer.TryParse(m_szFileNumber, nNumber) Then
+            filenumber = nNumber
+        End If
 
         status = KODAKSCANSDK.SetFileName(m_szFileName)
         If status <> 0 Then
@@ -399,6 +402,8 @@ Public Class Form1
     End Sub
 
     Private Sub lboxScanners_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lboxScanners.SelectedIndexChanged
+        ' Clearing the list leaves no item selected.
+        If lboxScanners.SelectedItem Is Nothing Then Exit Sub
         m_szScanner = lboxScanners.SelectedItem.ToString()
         gboxOpen.Enabled = True
         ConfigureButtons("Selected")
@@ -557,10 +562,13 @@ Public Class Form1
             End If
 
             ' Create a new stream.
-            Dim stream As New FileStream(filepath, FileMode.Open, FileAccess.Read)
-            ' Get the bitmap from the file using the image.fromstream() function.
-            PictureBox1.Image = Image.FromStream(stream)
-            stream.Close()
+            Using stream As New FileStream(filepath, FileMode.Open, FileAccess.Read)
+                ' Get the bitmap from the file using the image.fromstream() function, and copy it,
+                ' since that image needs its stream open.
+                Using page As Image = Image.FromStream(stream)
+                    PictureBox1.Image = New Bitmap(page)
+                End Using
+            End Using
             PictureBox1.SizeMode = PictureBoxSizeMode.StretchImage
         End If
     End Sub

@@ -346,5 +346,10 @@ Public Class FormTests
         Find(Of TextBox)("txtFileNumber").Text = "x"
         Assert.Equal(6, Scan().Length)
         Assert.Equal(300, Preview().Width)
+
+        ' So does an open with such text, once the SDK has answered with an error.
+        Assert.StartsWith("TestVB: An error occurred: SetFileNumber", Assert.Single(Open("Desk", number:="x")))
+        Assert.Equal({"page000017.tif", "page000018.tif", "page000019.tif"}, Scan())
+        Assert.Equal(300, Preview().Width)
     End Sub
 End Class
