@@ -69,7 +69,7 @@ Public Class Form1
         ' class. The event is reached through the type name, so this one subscription serves every
         ' instance.
         AddHandler Global.KODAKSCANSDK.Program.ScanEvent, _
-            New Global.KODAKSCANSDK.ScanEventHandler(AddressOf Me.PictureBox1_Click)
+            New Global.KODAKSCANSDK.ScanEventHandler(AddressOf Me.MyScanEvent_ScanEvent)
 
     End Sub
 
@@ -344,8 +344,8 @@ Public Class Form1
     ''' <summary>
     ''' The state names are compared as strings, and an unknown name changes nothing.
     ''' </summary>
-    Private Sub ConfigureButtons(ByVal button As Object)
-        Select Case button
+    Private Sub ConfigureButtons(ByVal state As String)
+        Select Case state
             Case "Language"
                 btnSelectScanner.Enabled = True
             Case "Selected"
@@ -544,7 +544,7 @@ Public Class Form1
     ''' Runs for each scan notification. Only the value "1" rebuilds the preview; any other value
     ''' leaves the picture as it is.
     ''' </summary>
-    Private Sub PictureBox1_Click(ByVal args As String) Handles MyScanEvent.ScanEvent
+    Private Sub MyScanEvent_ScanEvent(ByVal args As String) Handles MyScanEvent.ScanEvent
         Dim filepath As String
         If args = 1 Then  'incriment filenumber once
 
