@@ -58,10 +58,10 @@ Public Class Form1
         lboxDPIResolution.SelectedItem = m_szDpiResolution
         lboxCompressionType.SelectedIndex = Convert.ToInt32(m_szCompressionType)
         ' Index 1 is "50 Good", which matches the default quality of "50".
-        lboxJPEGQuality.SelectedIndex = Convert.ToInt32(1)
+        lboxJPEGQuality.SelectedIndex = 1
         lboxSharpen.SelectedIndex = Convert.ToInt32(m_szSharpen)
         ' Index 0 is "1 None", which matches the default blank deletion of "1".
-        lboxBlankImageDeletion.SelectedIndex = Convert.ToInt32(0)
+        lboxBlankImageDeletion.SelectedIndex = 0
         NumericUpDown1.Value = Convert.ToInt32(m_szBlankImageDeletionPercent)
         lboxImageRotation.SelectedIndex = Convert.ToInt32(m_szImageRotation)
         gboxSelect.Enabled = True
@@ -76,7 +76,7 @@ Public Class Form1
     ''' <summary>
     ''' End stops the process at once, so no scan notifications are handled after this.
     ''' </summary>
-    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyClass.FormClosing
+    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         KODAKSCANSDK = Nothing
         End
     End Sub
@@ -258,11 +258,11 @@ Public Class Form1
         End If
 
         status = KODAKSCANSDK.ShowScannerUI(m_szShowScannerUI)
-        if status <> 0 Then
+        If status <> 0 Then
             MsgBox("An error occurred: ShowScannerUI" + vbCrLf + status.ToString("X"))
         End If
 
-		gboxOpen.Enabled = False
+        gboxOpen.Enabled = False
 
         ConfigureButtons("Parameter")
     End Sub
@@ -481,7 +481,7 @@ Public Class Form1
             lblJPEGQuality.Enabled = False
             lboxJPEGQuality.Enabled = False
         Else
-            'file format JPEGG
+            'file format JPEG
             m_szFileType = "4"
             lblJPEGQuality.Enabled = True
             lboxJPEGQuality.Enabled = True
@@ -546,7 +546,7 @@ Public Class Form1
     ''' </summary>
     Private Sub MyScanEvent_ScanEvent(ByVal args As String) Handles MyScanEvent.ScanEvent
         Dim filepath As String
-        If args = 1 Then  'incriment filenumber once
+        If args = 1 Then  'increment filenumber once
 
             ' The counter is raised before the name is built, so a start number of 0 previews
             ' img000001 first. The prefix, folder and start number here must match what
